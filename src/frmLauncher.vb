@@ -1213,7 +1213,7 @@ L0:
             tResolution = "96"
             ' Each resolution has its own image folder under ui, which GetServerList skips as a
             ' server.
-            tUIPath = tLolaPath & "\ui\Default\"
+            tUIPath = tLolaPath & "/ui/Default/"
             Call LoadInterface()
             mnuRes96.Checked = True
             mnuRes120.Checked = False
@@ -1223,7 +1223,7 @@ L0:
     Public Sub mnuRes120_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRes120.Click
       If tResolution <> "120" Or bStartup Then
             tResolution = "120"
-            tUIPath = tLolaPath & "\ui\Default120\"
+            tUIPath = tLolaPath & "/ui/Default120/"
             Call LoadInterface()
             mnuRes96.Checked = False
             mnuRes120.Checked = True
