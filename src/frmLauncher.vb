@@ -718,7 +718,7 @@ Partial Friend Class frmLauncher
         ' closes the prompt.
         If cmdFade.Text = "Yes" Then
             If Not tLastHTMLfile = "" Then
-                lmyopen = ShellExecute(Me.Handle.ToInt32, "Open", tLastHTMLfile, Nothing, My.Application.Info.DirectoryPath, 1)
+                lmyopen = ShellExecute(Me.Handle.ToInt32, "Open", tLastHTMLfile, "", My.Application.Info.DirectoryPath, 1)
             End If
         End If
         UnlockControls()
@@ -1006,7 +1006,7 @@ L0:
                 Me.Visible = False
                 Me.Enabled = False
 
-                Call ExecCmd(tPath, tCliCommands)
+                Call ExecCmd(Trim(tPath), tCliCommands)
 
                 iUseOverride = False
                 Call OverrideCheck()

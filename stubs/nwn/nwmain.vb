@@ -5,7 +5,7 @@ Module nwmain
     Sub Main(ByVal args() As String)
         System.IO.Directory.CreateDirectory("logs")
         System.IO.File.AppendAllText(System.IO.Path.Combine("logs", "nwclientlog1.txt"),
-            "[Talk] " & AppDomain.CurrentDomain.FriendlyName & ": " & String.Join(" ", args) & Environment.NewLine)
+            "[Talk] " & AppDomain.CurrentDomain.FriendlyName.Split("\"c, "/"c).Last() & ": " & String.Join(" ", args) & Environment.NewLine)
         System.Threading.Thread.Sleep(1500)
     End Sub
 End Module
