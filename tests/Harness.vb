@@ -11,6 +11,7 @@ Imports System.Windows.Forms
 ''' </summary>
 Friend Module Harness
     Public ReadOnly LolaPath As String = Path.GetDirectoryName(GetType(NWNLaunchandLog.frmLauncher).Assembly.Location)
+    Private ReadOnly Repository As String = Path.Combine(LolaPath, "..", "..", "..", "..")
     Public GamePath As String
 
     Public Sub Fresh(Optional ByVal lolaIni As String = "ExitOnLaunch=False|LastServer=|NWNPathInUse=|Language=English|Resolution=96")
@@ -18,11 +19,12 @@ Friend Module Harness
             If Path.GetFileName(folder) <> "ui" Then Directory.Delete(folder, True)
         Next
         File.WriteAllText(Path.Combine(LolaPath, "lola.ini"), lolaIni.Replace("|", vbLf) & vbLf)
+        File.Copy(Path.Combine(Repository, "src", "language.ini"), Path.Combine(LolaPath, "language.ini"), True)
         Dim root As String = Path.Combine(Path.GetTempPath(), "lola-tests")
         If Directory.Exists(root) Then Directory.Delete(root, True)
         GamePath = Path.Combine(root, "c:", "NWN")
         Directory.CreateDirectory(Path.Combine(GamePath, "logs"))
-        Dim stubs As String = Path.Combine(LolaPath, "..", "..", "..", "..", "stubs", "nwn")
+        Dim stubs As String = Path.Combine(Repository, "stubs", "nwn")
         For Each name As String In {"chitin.key", "xp1.key", "xp2.key", "nwn.ini", "nwnplayer.ini"}
             File.Copy(Path.Combine(stubs, name), Path.Combine(GamePath, name))
         Next
@@ -43,9 +45,14 @@ Friend Module Harness
         Return NWNLaunchandLog.My.MyProject.Forms.frmLauncher
     End Function
 
+    Public Sub Click(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>
     ''' Runs action while answering the dialogs it opens, in order: each answer is the caption of the
-    ''' button to press, after "text|" typed into the dialog's text or file name box. Returns what
+    ''' button to press, after "text|" typed into the dialog's text or file name box, or "N|" picking
+    ''' the colour dialog's base colour N. Returns what
     ''' each dialog said, and fails on a dialog with no answer left or an answer left unused.
     ''' </summary>
     Public Function Answering(ByVal action As Action, ParamArray answers() As String) As List(Of String)
@@ -66,7 +73,11 @@ Friend Module Harness
                 End If
                 Dim answer As String = pending.Dequeue()
                 Dim bar As Integer = answer.LastIndexOf("|"c)
-                If bar >= 0 Then
+                Dim swatches As Control = dialog.Controls.Cast(Of Control)().FirstOrDefault(Function(c) c.GetType().Name = "BaseColorControl")
+                If bar >= 0 AndAlso swatches IsNot Nothing Then
+                    Click(swatches.Controls(CInt(answer.Substring(0, bar))))
+                    answer = answer.Substring(bar + 1)
+                ElseIf bar >= 0 Then
                     Dim box As Control = dialog.Controls.Cast(Of Control)().First(Function(c) TypeOf c Is TextBox OrElse
                         (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
                     box.Text = answer.Substring(0, bar)

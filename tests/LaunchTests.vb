@@ -71,7 +71,7 @@ Public Class LaunchTests
         Assert.Empty(Directory.GetFiles(Path.Combine(LolaPath, "Alpha"), "*.txt"))
 
         File.Delete(Path.Combine(GamePath, "logs", "nwclientlog1.txt"))
-        form.chkDoNotConnect.Checked = True
+        Click(form.chkDoNotConnect)
         form.mnuLaunch.PerformClick()
         Dim filed As String = Directory.GetFiles(Path.Combine(LolaPath, "Alpha"), "*.txt").Single()
         Assert.Equal("[Talk] nwmain.exe: -dmc", File.ReadAllText(filed).Trim())

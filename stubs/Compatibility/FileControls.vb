@@ -12,12 +12,15 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Path = Directory.GetCurrentDirectory()
         End Sub
 
+        ''' <summary>
+        ''' Takes "\" as a separator as VB6 does, so "\" alone is the root of the current drive.
+        ''' </summary>
         Public Property Path() As String
             Get
                 Return currentPath
             End Get
             Set(ByVal value As String)
-                currentPath = System.IO.Path.GetFullPath(value)
+                currentPath = System.IO.Path.GetFullPath(value.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                 Items.Clear()
                 For Each folder As String In Directory.GetDirectories(currentPath).OrderBy(Function(name) name)
                     Items.Add(System.IO.Path.GetFileName(folder))
