@@ -95,7 +95,7 @@ Public Class SettingsTests
         Answering(Sub() Click(form.lblColour(2)), "5|OK")
         Dim picked As Drawing.Color = form.lblColour(2).BackColor
         Assert.NotEqual(before, picked)
-        Click(form.chkSpeakerBold)
+        form.chkSpeakerBold.CheckState = Windows.Forms.CheckState.Checked
         form.cmdSave.PerformClick()
 
         NWNLaunchandLog.OpenLogIni("Alpha")
