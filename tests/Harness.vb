@@ -113,6 +113,13 @@ Friend Module Harness
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Picks the subfolder named in the folder browser, as a click on it does.
+    ''' </summary>
+    Public Sub Pick(ByVal browse As NWNLaunchandLog.dlgBrowse, ByVal name As String)
+        browse.dirLocation.DirListIndex = Enumerable.Range(0, browse.dirLocation.Items.Count).First(Function(i) Path.GetFileName(browse.dirLocation.DirList(i)) = name)
+    End Sub
+
     Public Function ImageColour(ByVal box As PictureBox) As Drawing.Color
         Return CType(box.Image, Drawing.Bitmap).GetPixel(0, 0)
     End Function

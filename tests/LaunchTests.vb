@@ -126,24 +126,26 @@ Public Class LaunchTests
     <Fact>
     Public Sub ViewOpensTheHtmlAndNoOrTheTimeoutClosesThePrompt()
         Fresh()
+        AddServer("Alpha", "IPAddress=127.0.0.1", "Port=5121")
         Dim marker As String = Path.Combine(GamePath, "opened.txt")
         Dim opener As String = Path.Combine(GamePath, "opener.sh")
         File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo ""$1 $(pwd)"" > '" & marker & "'" & vbLf)
         Process.Start("chmod", "+x """ & opener & """").WaitForExit()
         Environment.SetEnvironmentVariable("LOLA_OPEN_WITH", opener)
-        Dim log As String = Path.Combine(GamePath, "logs", "chat.txt")
-        File.WriteAllLines(log, {"Bob: hi"})
         Dim form = Started()
-        Answering(Sub() form.mnuOpenLog.PerformClick(), log & "|Open")
+        form.cboServer.Text = "Alpha"
+        form.mnuLaunch.PerformClick()
         form.cmdFade.PerformClick()
         Dim deadline As Date = Now.AddSeconds(10)
         While Not File.Exists(marker) AndAlso Now < deadline
             Threading.Thread.Sleep(50)
         End While
-        Assert.Equal(Path.ChangeExtension(log, ".htm") & " " & LolaPath, File.ReadAllText(marker).Trim())
+        Assert.Equal(Directory.GetFiles(Path.Combine(LolaPath, "Alpha"), "*.htm").Single() & " " & LolaPath, File.ReadAllText(marker).Trim())
         Assert.False(form.cmdFade.Visible Or form.cmdInclude.Visible)
         Assert.True(form.mnuOpenLog.Enabled)
 
+        Dim log As String = Path.Combine(GamePath, "logs", "chat.txt")
+        File.WriteAllLines(log, {"Bob: hi"})
         Answering(Sub() form.mnuOpenLog.PerformClick(), log & "|Open")
         form.cmdInclude.PerformClick()
         Assert.False(form.cmdFade.Visible Or form.cmdInclude.Visible)

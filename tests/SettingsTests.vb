@@ -56,9 +56,9 @@ Public Class SettingsTests
         Dim browse = Forms.dlgBrowse
         Assert.False(form.Enabled)
         browse.dirLocation.Path = GamePath
-        browse.dirLocation.DirListIndex = browse.dirLocation.Items.IndexOf("override")
+        Pick(browse, "override")
         Assert.False(browse.cmdOKButton.Enabled)
-        browse.dirLocation.DirListIndex = browse.dirLocation.Items.IndexOf("hak")
+        Pick(browse, "hak")
         browse.cmdOKButton.PerformClick()
         Assert.Equal(Path.Combine(GamePath, "hak"), form.txtOverridePath.Text)
         Assert.True(form.Enabled)
@@ -141,10 +141,10 @@ Public Class SettingsTests
         form.cmdBrowse.PerformClick()
         Dim browse = Forms.dlgBrowse
         browse.dirLocation.Path = GamePath
-        browse.dirLocation.DirListIndex = browse.dirLocation.Items.IndexOf("logs")
+        Pick(browse, "logs")
         Assert.False(browse.cmdOKButton.Enabled)
         browse.dirLocation.Path = Path.Combine(GamePath, "..")
-        browse.dirLocation.DirListIndex = browse.dirLocation.Items.IndexOf("NWN2")
+        Pick(browse, "NWN2")
         browse.cmdOKButton.PerformClick()
         Assert.Equal("Changed NWN path to:" & Path.GetFullPath(other), Answering(Sub() form.cmdSave.PerformClick(), "OK").Single())
         Assert.Equal(Path.GetFullPath(other), NWNLaunchandLog.tDataPath)
