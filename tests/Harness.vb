@@ -52,8 +52,8 @@ Friend Module Harness
     ''' <summary>
     ''' Runs action while answering the dialogs it opens, in order: each answer is the caption of the
     ''' button to press, after "text|" typed into the dialog's text or file name box, or "N|" picking
-    ''' the colour dialog's base colour N. Returns what
-    ''' each dialog said, and fails on a dialog with no answer left or an answer left unused.
+    ''' the colour dialog's base colour N. Returns what each dialog said, and fails on a dialog with no
+    ''' answer left or an answer left unused.
     ''' </summary>
     Public Function Answering(ByVal action As Action, ParamArray answers() As String) As List(Of String)
         Dim said As New List(Of String)
@@ -118,6 +118,10 @@ Friend Module Harness
     ''' </summary>
     Public Sub Pick(ByVal browse As NWNLaunchandLog.dlgBrowse, ByVal name As String)
         browse.dirLocation.DirListIndex = Enumerable.Range(0, browse.dirLocation.Items.Count).First(Function(i) Path.GetFileName(browse.dirLocation.DirList(i)) = name)
+    End Sub
+
+    Public Sub WaitForFile(ByVal file As String)
+        Threading.SpinWait.SpinUntil(Function() IO.File.Exists(file) AndAlso New FileInfo(file).Length > 0, 30000)
     End Sub
 
     Public Function ImageColour(ByVal box As PictureBox) As Drawing.Color

@@ -26,10 +26,7 @@ Public Class LaunchTests
     ''' </summary>
     Private Shared Function OverrideDuringSession() As Task(Of String)
         Return Task.Run(Function()
-                            Dim deadline As Date = Now.AddSeconds(30)
-                            While Now < deadline AndAlso Not File.Exists(Path.Combine(GamePath, "logs", "nwclientlog1.txt"))
-                                Threading.Thread.Sleep(20)
-                            End While
+                            WaitForFile(Path.Combine(GamePath, "logs", "nwclientlog1.txt"))
                             Return Game("nwn.ini")
                         End Function)
     End Function
@@ -84,11 +81,7 @@ Public Class LaunchTests
         RunInOwnProcess("server=Alpha", "mnuLaunch")
         Assert.Contains("LastServer=Alpha", File.ReadAllLines(Path.Combine(LolaPath, "lola.ini")))
         Dim log As String = Path.Combine(GamePath, "logs", "nwclientlog1.txt")
-        Dim deadline As Date = Now.AddSeconds(30)
-        While Not File.Exists(log) AndAlso Now < deadline
-            Threading.Thread.Sleep(50)
-        End While
-        Threading.Thread.Sleep(500)
+        WaitForFile(log)
 
         Dim said As List(Of String) = Nothing
         Dim form As NWNLaunchandLog.frmLauncher = Launcher()
@@ -136,10 +129,7 @@ Public Class LaunchTests
         form.cboServer.Text = "Alpha"
         form.mnuLaunch.PerformClick()
         form.cmdFade.PerformClick()
-        Dim deadline As Date = Now.AddSeconds(10)
-        While Not File.Exists(marker) AndAlso Now < deadline
-            Threading.Thread.Sleep(50)
-        End While
+        WaitForFile(marker)
         Assert.Equal(Directory.GetFiles(Path.Combine(LolaPath, "Alpha"), "*.htm").Single() & " " & LolaPath, File.ReadAllText(marker).Trim())
         Assert.False(form.cmdFade.Visible Or form.cmdInclude.Visible)
         Assert.True(form.mnuOpenLog.Enabled)
@@ -151,7 +141,7 @@ Public Class LaunchTests
         Assert.False(form.cmdFade.Visible Or form.cmdInclude.Visible)
 
         Answering(Sub() form.mnuOpenLog.PerformClick(), log & "|Open")
-        deadline = Now.AddSeconds(20)
+        Dim deadline As Date = Now.AddSeconds(20)
         While form.cmdFade.Visible AndAlso Now < deadline
             Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(50)
