@@ -44,6 +44,16 @@ Public Class SettingsTests
         Assert.Same(form.txtPort, form.ActiveControl)
         form.txtPort.Text = "5122"
         Leave(form.txtPort, form.txtPass)
+        form.txtPass.Text = "p:w"
+        Leave(form.txtPass, form.txtIP)
+        Assert.Same(form.txtPass, form.ActiveControl)
+        form.txtPass.Text = "pw"
+        Click(form.chkLastLogin)
+        Leave(form.txtPlayerName, form.txtIP)
+        Assert.Same(form.txtPlayerName, form.ActiveControl)
+        form.txtPlayerName.Text = "Hero"
+        form.txtPlayerPassword.Text = "secret"
+        Leave(form.txtPlayerPassword, form.txtIP)
 
         Click(form.lblPassword)
         Assert.Equal(Chr(0), form.txtPass.PasswordChar)
@@ -64,8 +74,8 @@ Public Class SettingsTests
         Assert.True(form.Enabled)
 
         form.cmdSave.PerformClick()
-        Assert.Equal({"IPAddress=10.0.0.5", "Port=5122", "Password=pw", "UseDMClient=False", "UseLastPlayerName=True", "PlayerName=",
-                      "PlayerPass=", "OverrideSwitching=True", "OverridePath=" & Path.Combine(GamePath, "hak")},
+        Assert.Equal({"IPAddress=10.0.0.5", "Port=5122", "Password=pw", "UseDMClient=False", "UseLastPlayerName=False", "PlayerName=Hero",
+                      "PlayerPass=secret", "OverrideSwitching=True", "OverridePath=" & Path.Combine(GamePath, "hak")},
                      File.ReadAllLines(Path.Combine(LolaPath, "Alpha", "server.ini")))
         Assert.Equal("Close", form.cmdAbandon.Text)
         form.cmdAbandon.PerformClick()
