@@ -14,12 +14,17 @@ Friend Module Harness
     Private ReadOnly Repository As String = Path.Combine(LolaPath, "..", "..", "..", "..")
     Public GamePath As String
 
-    Public Sub Fresh(Optional ByVal lolaIni As String = "ExitOnLaunch=False|LastServer=|NWNPathInUse=|Language=English|Resolution=96")
+    ''' <summary>
+    ''' Starts from the shipped lola.ini and language.ini, or from lolaIni's lines split at "|".
+    ''' </summary>
+    Public Sub Fresh(Optional ByVal lolaIni As String = Nothing)
         For Each folder As String In Directory.GetDirectories(LolaPath)
             If Path.GetFileName(folder) <> "ui" Then Directory.Delete(folder, True)
         Next
-        File.WriteAllText(Path.Combine(LolaPath, "lola.ini"), lolaIni.Replace("|", vbLf) & vbLf)
-        File.Copy(Path.Combine(Repository, "src", "language.ini"), Path.Combine(LolaPath, "language.ini"), True)
+        For Each name As String In {"lola.ini", "language.ini"}
+            File.Copy(Path.Combine(Repository, "src", name), Path.Combine(LolaPath, name), True)
+        Next
+        If lolaIni IsNot Nothing Then File.WriteAllText(Path.Combine(LolaPath, "lola.ini"), lolaIni.Replace("|", vbLf) & vbLf)
         Dim root As String = Path.Combine(Path.GetTempPath(), "lola-tests")
         If Directory.Exists(root) Then Directory.Delete(root, True)
         GamePath = Path.Combine(root, "c:", "NWN")

@@ -83,9 +83,7 @@ Public Class LaunchTests
         Dim log As String = Path.Combine(GamePath, "logs", "nwclientlog1.txt")
         WaitForFile(log)
 
-        Dim said As List(Of String) = Nothing
-        Dim form As NWNLaunchandLog.frmLauncher = Launcher()
-        said = Answering(Sub() form.Show(), "Yes")
+        Dim said As List(Of String) = Answering(Sub() Launcher().Show(), "Yes")
         Assert.StartsWith("There is a log file waiting to be processed.", said(0))
         Assert.False(File.Exists(log))
         Dim filed As String = Directory.GetFiles(Path.Combine(LolaPath, "Alpha"), "*.txt").Single()
