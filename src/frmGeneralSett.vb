@@ -7,9 +7,9 @@ Partial Friend Class frmGeneralSett
 	Inherits System.Windows.Forms.Form
 
     Private Sub CheckForChange()
-        ' Apply is enabled only while some control differs from the stored settings; any non-zero
-        ' CheckState counts as on.
-        If iLoggingEnabled = (chkDoLogging.CheckState <> 0) And iCamUnlocked = (chkUnlockCamera.CheckState <> 0) And iGoreUnlocked = (chkUnlockGore.CheckState <> 0) And iExitOnLaunch = (chkCloseLola.CheckState <> 0) And cboLanguage.Text = tLanguage Then
+        ' Apply is enabled only while some control or the path differs from the stored settings;
+        ' any non-zero CheckState counts as on.
+        If iLoggingEnabled = (chkDoLogging.CheckState <> 0) And iCamUnlocked = (chkUnlockCamera.CheckState <> 0) And iGoreUnlocked = (chkUnlockGore.CheckState <> 0) And iExitOnLaunch = (chkCloseLola.CheckState <> 0) And cboLanguage.Text = tLanguage And txtPath.Text = tDataPath Then
             cmdSave.Enabled = False
         Else
             cmdSave.Enabled = True
@@ -89,8 +89,7 @@ Partial Friend Class frmGeneralSett
     Private Sub txtPath_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtPath.TextChanged
         Dim NewPath As String
         NewPath = txtPath.Text
-        ' CheckForChange does not look at the path, so a differing path enables Apply here
-        ' directly.
+        ' A differing path enables Apply here directly; otherwise CheckForChange decides.
         If NewPath <> tDataPath Then
             cmdSave.Enabled = True
         Else
@@ -137,7 +136,7 @@ Partial Friend Class frmGeneralSett
     Private Sub frmGeneralSett_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         Dim Lcv As Short
         Dim LItem As String
-        Dim mTop As Short
+        Dim mTop As Single
 
         Call GetLanguageList()
 
@@ -204,6 +203,8 @@ Partial Friend Class frmGeneralSett
 
     Private Sub optDetected_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles optDetected.CheckedChanged
         If eventSender.Checked Then
+            ' Apply reads the path box, so it takes the detected install.
+            txtPath.Text = tNWNPath
             txtPath.Visible = False
             cmdBrowse.Visible = False
             If tDataPath <> tNWNPath Then

@@ -43,6 +43,7 @@ Partial Friend Class frmLauncher
         vValue = ""
         lRetVal = RegOpenKeyEx(&H80000000, sKeyName, 0, 1, hKey)
         lRetVal = QueryValueEx(hKey, sValueName, vValue)
+        RegCloseKey(hKey)
         AltQueryValue = vValue
     End Function
 
@@ -96,7 +97,7 @@ Partial Friend Class frmLauncher
         Else
             ' The name becomes a folder name under the Lola folder, so characters Windows forbids
             ' in file names are rejected.
-            If InStr(tString, "/") > 0 Or InStr(tString, "\") > 0 Or InStr(tString, ":") > 0 Or InStr(tString, "*") > 0 Or InStr(tString, "?") > 0 Or InStr(tString, "<") > 0 Or InStr(tString, ">") > 0 Or InStr(tString, "|") > 0 Then
+            If InStr(tString, "/") > 0 Or InStr(tString, "\") > 0 Or InStr(tString, ":") > 0 Or InStr(tString, "*") > 0 Or InStr(tString, "?") > 0 Or InStr(tString, """") > 0 Or InStr(tString, "<") > 0 Or InStr(tString, ">") > 0 Or InStr(tString, "|") > 0 Then
                 Return False
             Else
                 Return True
@@ -150,7 +151,7 @@ Partial Friend Class frmLauncher
         ' InputBox returns "" on Cancel, which fails validation and leads to the Retry/Cancel
         ' prompt.
         While Not ValidServerName(tResName)
-            iUserInput = CShort(MsgBox("Sorry, you need to enter a valid name, without using the following characters: / \ : * ? < > |", MsgBoxStyle.RetryCancel))
+            iUserInput = CShort(MsgBox("Sorry, you need to enter a valid name, without using the following characters: / \ : * ? "" < > |", MsgBoxStyle.RetryCancel))
             If iUserInput = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
@@ -446,8 +447,8 @@ Partial Friend Class frmLauncher
 
     ''' <summary>
     ''' Colours OOC text with ChatColours(4), the same row EditOutSWTP uses for mode 4. With an end
-    ''' marker, the colour runs to its last occurrence and the rest of the line follows uncoloured.
-    ''' Without one, it runs to the end of the line.
+    ''' marker after the start, the colour runs to its last occurrence and the rest of the line
+    ''' follows uncoloured. Without one, it runs to the end of the line.
     ''' </summary>
     Public Function EditOOC(ByVal tRawLine As String, ByVal tOOCDel1 As String, ByVal tOOCDel2 As String, ByVal bAlphaTest As Boolean)
         Dim iLocStart As Short
@@ -481,7 +482,7 @@ Partial Friend Class frmLauncher
 
         If Not tOOCDel2 = "" Then
             iLocEnd = CShort(InStrRev(tRawLine, tOOCDel2))
-            If iLocEnd > 0 Then
+            If iLocEnd > iLocStart Then
                 tLeftHalf = Mid(tRawLine, iLocStart, iLocEnd - iLocStart + 1) & "</font>" & Mid(tRawLine, iLocEnd + 1)
             Else
                 tLeftHalf = Mid(tRawLine, iLocStart) & "</font>"
@@ -703,12 +704,13 @@ Partial Friend Class frmLauncher
         cboServer.Enabled = True
         mnuOpenLog.Enabled = True
 
-        ' The launch and toolset menu entries need the game folder; the picture buttons are
-        ' enabled regardless.
+        ' The launch and toolset menu entries need the game folder, and launch also a selected
+        ' server, as the selection handler sets it.
         If tDataPath <> "" Then
             mnuLaunch.Enabled = True
             mnuOpenToolset.Enabled = True
         End If
+        cboServer_SelectedIndexChanged(cboServer, New System.EventArgs())
         txtPeek.Text = ""
     End Sub
 
@@ -858,8 +860,8 @@ Partial Friend Class frmLauncher
         Else
             dlgOpenOpen.InitialDirectory = tLolaPath
         End If
-        dlgOpenOpen.ShowDialog()
-        tOpenname = dlgOpenOpen.FileName
+        ' Cancel leaves the last file name in the dialog, so it converts nothing.
+        If dlgOpenOpen.ShowDialog() = DialogResult.OK Then tOpenname = dlgOpenOpen.FileName Else tOpenname = ""
         If Not (tOpenname = "") Then
             ' E.g. "C:\logs\chat.txt" gives tInDir "C:\logs\" and tLogFilename "chat". ChatConvert
             ' adds ".txt" back, so the file read is always the .txt of that name, whatever
@@ -914,7 +916,7 @@ Partial Friend Class frmLauncher
       Dim iFileNo As Integer
       Dim sPath As String
 
-      ' Any error jumps to L0, which breaks into an attached debugger.
+      ' Any error jumps to L0, which closes the file, breaks into an attached debugger and gives "".
       On Error GoTo L0
 
       Filepath = tDataPath & "\override\originalpath.txt"
@@ -934,7 +936,9 @@ Partial Friend Class frmLauncher
       End If
 
 L0:
+        If iFileNo <> 0 Then FileClose(iFileNo)
         Debugger.Break()
+        Return ""
     End Function
 
     ''' <summary>

@@ -109,7 +109,7 @@ L0:
         Me.Text = "Logging Options - " & tLaunchServer
 
         'Set top/left so the start of the controll
-        Dim sngTop As Short
+        Dim sngTop As Single
         sngTop = VB6.PixelsToTwipsY(frmLauncher.Top)
         ' If the launcher sits too near the top to fit this form above it, the form goes below the
         ' launcher; otherwise it goes directly above.

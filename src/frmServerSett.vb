@@ -8,8 +8,8 @@ Friend Class frmServerSett
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
-	''' Starts from disabled, so a call here clears an enable made by the text-box handlers unless a
-	''' checkbox or the override path differs from its saved value.
+	''' Starts from disabled and enables Save while a checkbox, the override path or a text box
+	''' differs from its saved value.
 	''' </summary>
 	Private Sub CheckForSave()
 		
@@ -26,7 +26,7 @@ Friend Class frmServerSett
 			cmdAbandon.Text = "Cancel"
 		End If
 		
-		If tOverridePath <> txtOverridePath.Text Then
+		If tOverridePath <> txtOverridePath.Text Or tCurServerIP <> txtIP.Text Or tCurServerPort <> txtPort.Text Or tPassword <> txtPass.Text Or tPlayerName <> txtPlayerName.Text Or tPlayerPass <> txtPlayerPassword.Text Then
 			cmdSave.Enabled = True
 			cmdAbandon.Text = "Cancel"
 		End If
@@ -134,12 +134,12 @@ Friend Class frmServerSett
 	
 	Private Sub frmServerSett_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		
-		Dim sPos As Short
+		Dim sPos As Single
 
 		
 		' Positions are worked in twips; at 15 twips per pixel a launcher at Left 100 is 1500. If
 		' that is less than this form's width, the form goes right of the launcher, otherwise left
-		' of it. sPos is a Short, so it holds at most 32767.
+		' of it.
 		sPos = Microsoft.VisualBasic.Compatibility.VB6.PixelsToTwipsX(frmLauncher.Left)
 		
 		If sPos < Microsoft.VisualBasic.Compatibility.VB6.PixelsToTwipsX(Me.Width) Then
@@ -155,7 +155,7 @@ Friend Class frmServerSett
 		Me.Text = "Server Settings - " & tLaunchServer
 		
 		' Must run before the controls are filled. The handlers fired by the assignments below
-		' compare against these values, so Save stays disabled.
+		' compare against these values, and CheckForSave at the end leaves Save disabled.
 		Call OpenServerIni(tLaunchServer)
 
 
@@ -195,6 +195,7 @@ Friend Class frmServerSett
 			chkOverrideSwitch.CheckState = System.Windows.Forms.CheckState.Unchecked
 		End If
 		txtOverridePath.Text = tOverridePath
+		Call CheckForSave()
 		
 		frmLauncher.Enabled = False
 		

@@ -12,7 +12,8 @@ Module mdlFileAccess
 	
 	''' <summary>
 	''' Options 1 to 3 match the rows of tLineItems and iSettings in UpdateNWNSettings, and option 4
-	''' sets the override folder. Only iDe is written, except that option 1 also reads iSo.
+	''' sets the override folder. Only iDe is written, except that option 1 also reads iSo unless
+	''' iSo is 0, as when a missing key is inserted.
 	''' </summary>
 	Public Sub WriteOption(ByVal iOptNo As Short, ByVal iSetting As Boolean, ByVal iDe As Short, ByVal iSo As Short, Optional ByVal tPath As String = "")
 		'DESCRIPTION: Writes one option (iOptNo) from the Source (iSo) file to the
@@ -31,8 +32,8 @@ Module mdlFileAccess
                 PrintLine(iDe, "Memory Access=1")
 			End If
 			' Two lines are written for one matched line, so the following source line is read and
-			' dropped rather than copied. Nothing is read at end of file.
-			If Not EOF(iSo) Then tVal = LineInput(iSo)
+			' dropped rather than copied. Nothing is read at end of file or without a source.
+			If iSo <> 0 AndAlso Not EOF(iSo) Then tVal = LineInput(iSo)
 		End If
 		
         '2 - Logging
@@ -150,8 +151,8 @@ Module mdlFileAccess
 
         Do While Not EOF(iSourceNWN)
             tTmpString = LineInput(iSourceNWN)
-            ' Rows are tested in order and Exit For stops at the first hit, so at most one option
-            ' is written per source line.
+            ' Rows are tested in order and Exit For stops at the first key found. A header lets
+            ' every row whose key is still missing insert its option before it.
             For iLine = 1 To 3
                 tMrkString = tLineItems(iLine, 1)
                 If Left(tTmpString, Len(tMrkString)) = tMrkString Then
@@ -165,12 +166,9 @@ Module mdlFileAccess
                     tMrkString = tLineItems(iLine, 2)
                     If Left(tTmpString, Len(tMrkString)) = tMrkString Then
                         tLineItems(iLine, 2) = "[[]]"
-                        ' The option goes before the header, which places it at the end of the
-                        ' previous section.
-                        WriteOption(iLine, iSettings(iLine), iDestLOLA, iSourceNWN)
-                        PrintLine(iDestLOLA, tTmpString)
-                        tTmpString = ""
-                        Exit For
+                        ' The option goes before the header, which is printed after the loop and so
+                        ' ends up at the end of the previous section.
+                        WriteOption(iLine, iSettings(iLine), iDestLOLA, 0)
                     End If
                 End If
             Next iLine
@@ -421,6 +419,7 @@ Module mdlFileAccess
         Exit Sub
 
 ErrorLabel:
+        If iFind <> 0 Then FileClose(iFind)
         MsgBox("Error in OpenLogIni" & vbCr & "Settings: " & tServer & vbCr & "Send this info to Dana at support@launcher.example")
     End Sub
 

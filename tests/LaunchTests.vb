@@ -107,11 +107,16 @@ Public Class LaunchTests
         Assert.Contains("View file?", form.txtPeek.Text)
 
         form.cmdInclude.PerformClick()
+        Assert.False(form.pctLaunch.Enabled Or form.mnuLaunch.Enabled)
         form.cboServer.Text = "Alpha"
         Answering(Sub() form.mnuOpenLog.PerformClick(), log & "|Open")
         html = File.ReadAllText(Path.ChangeExtension(log, ".htm"))
         Assert.Contains("TEXT=0A0B0C>", html)
         Assert.DoesNotContain("Bob", html)
+        form.cmdInclude.PerformClick()
+        File.Delete(Path.ChangeExtension(log, ".htm"))
+        Answering(Sub() form.mnuOpenLog.PerformClick(), "Cancel")
+        Assert.False(File.Exists(Path.ChangeExtension(log, ".htm")))
     End Sub
 
     <Fact>

@@ -37,6 +37,7 @@ Public Class RulesTests
     <InlineData("[Sun] Bob: a brooch", "<B>Bob</B>: a brooch")>
     <InlineData("[Sun] Bob: hi // lag", "<B>Bob</B>: hi <font color=400AFF>// lag</font>")>
     <InlineData("[Sun] Bob: hi ((afk)) back", "<B>Bob</B>: hi <font color=400AFF>((afk))</font> back")>
+    <InlineData("[Sun] Bob: a) ((b", "<B>Bob</B>: a) <font color=400AFF>((b</font>")>
     <InlineData("WARNING: LocalVaultFilter=1", "")>
     <InlineData("GameSpy Connect Failed", "")>
     Public Sub ConvertsALineWithTheSavedColoursAndModes(ByVal raw As String, ByVal html As String)

@@ -26,10 +26,12 @@ Public Class SettingsTests
         Directory.CreateDirectory(Path.Combine(GamePath, "override"))
         Directory.CreateDirectory(Path.Combine(GamePath, "hak"))
         Dim launcher = Started()
+        launcher.Left = 2300
         launcher.cboServer.Text = "Alpha"
         launcher.mnuServSett.PerformClick()
         Dim form = Forms.frmServerSett
         Assert.False(launcher.Enabled)
+        Assert.True(form.Left < launcher.Left)
         Assert.Equal({"127.0.0.1", "5121", "pw"}, {form.txtIP.Text, form.txtPort.Text, form.txtPass.Text})
         Assert.False(form.cmdSave.Enabled Or form.txtOverridePath.Enabled Or form.cmdBrowse.Enabled)
 
@@ -48,6 +50,9 @@ Public Class SettingsTests
         Leave(form.txtPass, form.txtIP)
         Assert.Same(form.txtPass, form.ActiveControl)
         form.txtPass.Text = "pw"
+        Click(form.chkOverrideSwitch)
+        Click(form.chkOverrideSwitch)
+        Assert.True(form.cmdSave.Enabled)
         Click(form.chkLastLogin)
         Leave(form.txtPlayerName, form.txtIP)
         Assert.Same(form.txtPlayerName, form.ActiveControl)
@@ -87,6 +92,7 @@ Public Class SettingsTests
         Fresh()
         AddServer("Alpha", "IPAddress=127.0.0.1", "Port=5121")
         Dim launcher = Started()
+        launcher.Top = 2500
         launcher.cboServer.Text = "Alpha"
         launcher.mnuLogSett.PerformClick()
         Dim form = Forms.frmLogSett
@@ -125,6 +131,7 @@ Public Class SettingsTests
             File.Copy(Path.Combine(GamePath, name), Path.Combine(other, name))
         Next
         Dim launcher = Started()
+        launcher.Top = 2500
         launcher.mnuGenSett.PerformClick()
         Dim form = Forms.frmGeneralSett
         Assert.False(launcher.Enabled)
@@ -143,6 +150,14 @@ Public Class SettingsTests
         Assert.Equal("[Sprechen]", NWNLaunchandLog.TalkModes(0))
         Assert.True(launcher.Enabled)
 
+        Dim playerIni As String = Path.Combine(GamePath, "nwnplayer.ini")
+        File.WriteAllLines(playerIni, {"[Game Options]", "[Server Options]", "Hide Second Store Item=0"})
+        launcher.mnuGenSett.PerformClick()
+        Click(Forms.frmGeneralSett.chkUnlockGore)
+        Forms.frmGeneralSett.cmdSave.PerformClick()
+        Assert.Equal({"[Game Options]", "Memory Level=1", "Memory Access=1", "ClientChatLogging=1", "[Server Options]", "Hide Second Store Item=0"},
+                     File.ReadAllLines(playerIni))
+
         launcher.mnuGenSett.PerformClick()
         form = Forms.frmGeneralSett
         form.optAlternative.Checked = True
@@ -160,6 +175,10 @@ Public Class SettingsTests
         Assert.Equal(Path.GetFullPath(other), NWNLaunchandLog.tDataPath)
         Assert.Equal(Drawing.Color.FromArgb(192, 0, 0), ImageColour(launcher.pctSou))
 
+        launcher.mnuGenSett.PerformClick()
+        Forms.frmGeneralSett.optDetected.Checked = True
+        Assert.Equal("Changed NWN path to:" & GamePath, Answering(Sub() Forms.frmGeneralSett.cmdSave.PerformClick(), "OK").Single())
+        Assert.Equal(GamePath, NWNLaunchandLog.tDataPath)
         launcher.mnuGenSett.PerformClick()
         Forms.frmGeneralSett.cmdAbandon.PerformClick()
         Assert.True(launcher.Enabled)
