@@ -699,18 +699,15 @@ Partial Friend Class frmLauncher
         cmdInclude.Text = "Include"
         pctOpenLog.Enabled = True
         pctOpenLog.Image = Image.FromFile(tUIPath & "openlog_df.bmp")
-        pctLaunch.Enabled = True
-        pctLaunch.Image = Image.FromFile(tUIPath & "launch_df.bmp")
+        ' Launch needs a selected server and the game folder, as the selection handler sets it.
+        cboServer_SelectedIndexChanged(cboServer, New System.EventArgs())
         cboServer.Enabled = True
         mnuOpenLog.Enabled = True
 
-        ' The launch and toolset menu entries need the game folder, and launch also a selected
-        ' server, as the selection handler sets it.
+        ' The toolset menu entry needs the game folder.
         If tDataPath <> "" Then
-            mnuLaunch.Enabled = True
             mnuOpenToolset.Enabled = True
         End If
-        cboServer_SelectedIndexChanged(cboServer, New System.EventArgs())
         txtPeek.Text = ""
     End Sub
 
