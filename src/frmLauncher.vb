@@ -29,7 +29,7 @@ Partial Friend Class frmLauncher
         Dim vValue As String     ' setting of queried value
 
         vValue = ""
-        lRetVal = RegOpenKeyEx(&H80000002, sKeyName, 0, 1, hKey)
+        lRetVal = RegOpenKeyEx(HKEY_LOCAL_MACHINE, sKeyName, 0, KEY_QUERY_VALUE, hKey)
         lRetVal = QueryValueEx(hKey, sValueName, vValue)
         RegCloseKey(hKey)
         QueryValue = vValue
@@ -41,7 +41,7 @@ Partial Friend Class frmLauncher
         Dim vValue As String    ' setting of queried value
 
         vValue = ""
-        lRetVal = RegOpenKeyEx(&H80000000, sKeyName, 0, 1, hKey)
+        lRetVal = RegOpenKeyEx(HKEY_CLASSES_ROOT, sKeyName, 0, KEY_QUERY_VALUE, hKey)
         lRetVal = QueryValueEx(hKey, sValueName, vValue)
         RegCloseKey(hKey)
         AltQueryValue = vValue
