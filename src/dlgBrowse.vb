@@ -26,9 +26,7 @@ Friend Class dlgBrowse
 	End Sub
 	
 	Private Sub dirLocation_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dirLocation.SelectedIndexChanged
-    Dim CurrentDir As Object
 		Dim TempDir As String
-    Dim sCheck As Object
 
 		'Do some test to the selected string to turn off the OK button if needed.
 		TempDir = Me.dirLocation.DirList(Me.dirLocation.DirListIndex)
@@ -39,8 +37,7 @@ Friend Class dlgBrowse
 		
 		If CheckExeRequired Then
 			' Dir returns an empty string when nwmain.exe is not in the folder.
-			CurrentDir = Dir(TempDir & "\nwmain.exe")
-			If Not CurrentDir = "" Then
+			If Not Dir(TempDir & "\nwmain.exe") = "" Then
 				Me.cmdOKButton.Enabled = True
 				tNewPath = TempDir
 			Else
@@ -53,8 +50,7 @@ Friend Class dlgBrowse
 			' A folder ending in "override" is refused, e.g. "C:\NWN\override" and also
 			' "C:\NWN\myoverride"; any path containing "override.previous" is refused, subfolders
 			' included.
-			sCheck = (Microsoft.VisualBasic.Right(TempDir, 8) = "override") Or InStr(TempDir, "override.previous") > 0
-			If sCheck Then
+			If (Microsoft.VisualBasic.Right(TempDir, 8) = "override") Or InStr(TempDir, "override.previous") > 0 Then
 				Me.cmdOKButton.Enabled = False
 				tNewPath = ""
 			Else

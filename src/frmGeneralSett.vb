@@ -87,10 +87,8 @@ Partial Friend Class frmGeneralSett
     End Sub
 
     Private Sub txtPath_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtPath.TextChanged
-        Dim NewPath As String
-        NewPath = txtPath.Text
         ' A differing path enables Apply here directly; otherwise CheckForChange decides.
-        If NewPath <> tDataPath Then
+        If txtPath.Text <> tDataPath Then
             cmdSave.Enabled = True
         Else
             CheckForChange()

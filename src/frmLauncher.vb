@@ -263,7 +263,6 @@ Partial Friend Class frmLauncher
         Dim tToolsetPath As String
         Dim iDriveLetterLoc As Short
         Dim tDriveCommand As String
-        Dim iReturnCode As Integer
 
         tToolsetPath = CStr(tDataPath & "\nwtoolset.exe")
         ' Everything before the last colon is the drive, e.g. "C:\Games\NWN" gives "C", so
@@ -284,7 +283,7 @@ Partial Friend Class frmLauncher
         ' The toolset runs with the game folder as its current drive and directory.
         ChDrive(tDriveCommand)
         ChDir(tDataPath)
-        iReturnCode = Me.ExecCmd(tToolsetPath, "")
+        Call Me.ExecCmd(tToolsetPath, "")
 
         ' Clearing iUseOverride makes OverrideCheck call UpdateOverride("") and revert the
         ' server's override.
@@ -321,8 +320,7 @@ Partial Friend Class frmLauncher
             iLocBreaker = CShort(InStr(tRawLine, TalkModes(TalkModesRow)))
             If iLocBreaker > 0 Then
                 If ChatColours(TalkModesRow).exclude = "Exclude Auto" Then
-                    tRawLine = ""
-                    Return tRawLine
+                    Return ""
                 End If
                 If ChatColours(TalkModesRow).exclude = "Fade Auto" Then
                     sColourTochange = "404040"
@@ -352,8 +350,7 @@ Partial Friend Class frmLauncher
 
         If iLocBreaker > 0 Then
             If ChatColours(0).exclude = "Exclude Auto" Then
-                tRawLine = ""
-                Return tRawLine
+                Return ""
             End If
             tLeftHalf = Strings.Left(tRawLine, iLocBreaker - 1)
             tRightHalf = Mid(tRawLine, iLocBreaker + Len(TalkModes(0)))
@@ -509,8 +506,7 @@ Partial Friend Class frmLauncher
         ' don't include in HTML file any lines containing server info
         If InStr(tRawLine, ContainsFilterString) > 0 Or _
             InStr(tRawLine, ContainsFailString) > 0 Then
-            tPhase2 = ""
-            Return tPhase2
+            Return ""
         End If
 
         tPhase1 = tRawLine                 'tPhase1 is an editing aid
@@ -712,12 +708,11 @@ Partial Friend Class frmLauncher
     End Sub
 
     Private Sub cmdFade_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFade.Click
-        Dim lmyopen As Double
         ' Only "Yes" opens the HTML file in the program registered for it. Either way, the click
         ' closes the prompt.
         If cmdFade.Text = "Yes" Then
             If Not tLastHTMLfile = "" Then
-                lmyopen = ShellExecute(Me.Handle.ToInt32, "Open", tLastHTMLfile, "", My.Application.Info.DirectoryPath, 1)
+                ShellExecute(Me.Handle.ToInt32, "Open", tLastHTMLfile, "", My.Application.Info.DirectoryPath, 1)
             End If
         End If
         UnlockControls()
@@ -731,112 +726,76 @@ Partial Friend Class frmLauncher
     End Sub
 
     Private Sub pctLogging_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLogging.MouseDown
-        ' Converts the MouseButtons and Keys flags to small numbers: Left (&H100000) becomes 1,
-        ' and Shift (&H10000) becomes 1, Control 2, Alt 4. Only a left press shows the pressed
-        ' (_dn) image, and MouseUp restores _df. The handlers below follow the same pattern.
+        ' Converts the MouseButtons flag to a small number: Left (&H100000) becomes 1. Only a left
+        ' press shows the pressed (_dn) image, and MouseUp restores _df. The handlers below follow
+        ' the same pattern.
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLogging.Image = Image.FromFile(tUIPath & "logging_dn.bmp")
     End Sub
 
     Private Sub pctLogging_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLogging.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLogging.Image = Image.FromFile(tUIPath & "logging_df.bmp")
     End Sub
 
     Private Sub pctServer_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctServer.MouseDown
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctServer.Image = Image.FromFile(tUIPath & "server_dn.bmp")
     End Sub
 
     Private Sub pctServer_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctServer.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctServer.Image = Image.FromFile(tUIPath & "server_df.bmp")
     End Sub
 
     Private Sub pctGeneral_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctGeneral.MouseDown
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctGeneral.Image = Image.FromFile(tUIPath & "general_dn.bmp")
     End Sub
 
     Private Sub pctGeneral_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctGeneral.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctGeneral.Image = Image.FromFile(tUIPath & "general_df.bmp")
     End Sub
 
     Private Sub pctOpenLog_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctOpenLog.MouseDown
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctOpenLog.Image = Image.FromFile(tUIPath & "openlog_dn.bmp")
     End Sub
 
     Private Sub pctOpenLog_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctOpenLog.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctOpenLog.Image = Image.FromFile(tUIPath & "openlog_df.bmp")
     End Sub
 
     Private Sub pctLaunch_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLaunch.MouseDown
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLaunch.Image = Image.FromFile(tUIPath & "launch_dn.bmp")
     End Sub
 
     Private Sub pctLaunch_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLaunch.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLaunch.Image = Image.FromFile(tUIPath & "launch_df.bmp")
     End Sub
 
     Private Sub pctExit_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctExit.MouseDown
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctExit.Image = Image.FromFile(tUIPath & "exit_dn.bmp")
     End Sub
 
     Private Sub pctExit_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctExit.MouseUp
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
-        Dim Shift As Short = CShort((System.Windows.Forms.Control.ModifierKeys) \ &H10000)
-        Dim X As Single = eventArgs.X
-        Dim Y As Single = eventArgs.Y
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctExit.Image = Image.FromFile(tUIPath & "exit_df.bmp")
     End Sub

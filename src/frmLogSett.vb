@@ -40,7 +40,6 @@ L0:
         Dim Index As Short = cmdMode.GetIndex(eventSender)
         Dim ModeCtr As Short
         Dim i As Short
-        Dim carryOn As Boolean
 
         Dim ThisMode As String
         'Read in button's text
@@ -50,14 +49,12 @@ L0:
         For i = 0 To 2
             ' There is no early exit, so if the text appears in more than one slot the last match
             ' decides.
-            carryOn = (ExcludeModes(i) = ThisMode)
-            If carryOn Then ModeCtr = i + 1
+            If ExcludeModes(i) = ThisMode Then ModeCtr = i + 1
         Next i
 
         ' Text matching slot 2 wraps round to slot 0, and text matching no slot leaves ModeCtr at
         ' 0, so it also shows slot 0.
-        carryOn = (ModeCtr > 2)
-        If carryOn Then ModeCtr = 0
+        If ModeCtr > 2 Then ModeCtr = 0
         cmdMode(Index).Text = ExcludeModes(ModeCtr)
     End Sub
 

@@ -72,7 +72,7 @@ Module mdlFileAccess
 	''' </summary>
 	Public Sub UpdateOverride(ByVal tOPath As String)
         Dim tTmpString, tMrkString As String
-        Dim iDestLOLA, iDestNWN, iSourceNWN As Short
+        Dim iDestLOLA, iSourceNWN As Short
         Dim tLineItems(1, 2) As String
 		
         iDestLOLA = FreeFile()
@@ -125,7 +125,7 @@ Module mdlFileAccess
         'that case your modifications, effected in NWN, are preserved
 		
         Dim tTmpString, tMrkString As String
-        Dim iDestLOLA, iDestNWN, iSourceNWN As Short
+        Dim iDestLOLA, iSourceNWN As Short
         ' Rows 1 to 3 are used, and row 0 and column 0 stay empty. Column 1 holds the key prefix,
         ' and column 2 the section header before which a missing key is inserted.
         Dim tLineItems(3, 2) As String
@@ -226,8 +226,6 @@ Module mdlFileAccess
 	End Function
 	
 	Public Sub CheckNWNIni()
-        Dim iFind As Short
-
         iLoggingEnabled = CheckNWNSetting("ClientChatLogging=", "[Game Options]", "[Server Options]")
         iCamUnlocked = CheckNWNSetting("UnlockCamera=", "[Control Options]", "[Profile]")
         iGoreUnlocked = CheckNWNSetting("Memory Level=", "[Game Options]", "[Server Options]")
@@ -304,7 +302,7 @@ Module mdlFileAccess
     End Sub
 
     Public Sub LoadNWNColours()
-        Dim iFind, iLoop As Short
+        Dim iFind As Short
         Dim tTmpString, tMrkString As String
 
         tTmpString = ""
@@ -428,7 +426,7 @@ ErrorLabel:
     ''' reads this line order by position.
     ''' </summary>
     Public Sub SaveLogIni(ByVal tServer As String)
-        Dim iFind, iRow, iNoOfChats As Short
+        Dim iFind, iRow As Short
 
         'ChatColours file
         iFind = FreeFile()
@@ -531,7 +529,7 @@ ErrorLabel:
 	
     Public Sub ChangeLanguage()
         Dim iFind As Short
-        Dim tTmpString, tMrkString, tSourcePath As String
+        Dim tTmpString, tSourcePath As String
         Dim iDummy As Short
 
         tTmpString = ""
