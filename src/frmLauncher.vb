@@ -151,7 +151,7 @@ Partial Friend Class frmLauncher
         ' InputBox returns "" on Cancel, which fails validation and leads to the Retry/Cancel
         ' prompt.
         While Not ValidServerName(tResName)
-            iUserInput = CShort(MsgBox("Sorry, you need to enter a valid name, without using the following characters: / \ : * ? "" < > |", MsgBoxStyle.RetryCancel))
+            iUserInput = MsgBox("Sorry, you need to enter a valid name, without using the following characters: / \ : * ? "" < > |", MsgBoxStyle.RetryCancel)
             If iUserInput = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
@@ -163,13 +163,13 @@ Partial Friend Class frmLauncher
         If Dir(tLolaPath & "\" & tResName, FileAttribute.Directory) <> "" Then
             If (GetAttr(tLolaPath & "\" & tResName) And FileAttribute.Directory) = FileAttribute.Directory Then
 
-                iUserInput = CShort( _
+                iUserInput = _
                 MsgBox _
                     ("This server name is already recorded. " & _
                      "If it does not show on your list of servers " & _
                      "e.g. because you deleted it from the list, " & _
                      "then click Yes to restore it. Otherwise click No.", _
-                     MsgBoxStyle.YesNo))
+                     MsgBoxStyle.YesNo)
 
                 If iUserInput = MsgBoxResult.Yes Then
                     Call RestoreServer(tResName)
@@ -248,7 +248,7 @@ Partial Friend Class frmLauncher
             tPort = Mid(tPort, 2)
         End While
 
-        iFileNo = CShort(FreeFile())
+        iFileNo = FreeFile()
         ' OpenMode.Output replaces any existing server.ini, including one restored from
         ' server.bak.
         FileOpen(iFileNo, tLolaPath & "\" & tName & "\server.ini", OpenMode.Output)
@@ -264,10 +264,10 @@ Partial Friend Class frmLauncher
         Dim iDriveLetterLoc As Short
         Dim tDriveCommand As String
 
-        tToolsetPath = CStr(tDataPath & "\nwtoolset.exe")
+        tToolsetPath = tDataPath & "\nwtoolset.exe"
         ' Everything before the last colon is the drive, e.g. "C:\Games\NWN" gives "C", so
         ' tDataPath must hold a colon.
-        iDriveLetterLoc = CShort(InStrRev(tDataPath, ":"))
+        iDriveLetterLoc = InStrRev(tDataPath, ":")
         tDriveCommand = Mid(tDataPath, 1, iDriveLetterLoc - 1)
         tDriveCommand = UCase(tDriveCommand)
 
@@ -317,7 +317,7 @@ Partial Friend Class frmLauncher
         TalkModesRow = 1
 
         While TalkModesRow <= 5
-            iLocBreaker = CShort(InStr(tRawLine, TalkModes(TalkModesRow)))
+            iLocBreaker = InStr(tRawLine, TalkModes(TalkModesRow))
             If iLocBreaker > 0 Then
                 If ChatColours(TalkModesRow).exclude = "Exclude Auto" Then
                     Return ""
@@ -325,13 +325,13 @@ Partial Friend Class frmLauncher
                 If ChatColours(TalkModesRow).exclude = "Fade Auto" Then
                     sColourTochange = "404040"
                 Else
-                    sColourTochange = CStr(HexRGB(ChatColours, TalkModesRow))
+                    sColourTochange = HexRGB(ChatColours, TalkModesRow)
                 End If
                 tLeftHalf = Strings.Left(tRawLine, iLocBreaker - 1) & "<font color=" & sColourTochange & ">"
                 tRightHalf = Mid(tRawLine, iLocBreaker + Len(TalkModes(TalkModesRow))) & "</font>"
                 tRawLine = tLeftHalf & tRightHalf
             End If
-            TalkModesRow = CShort(TalkModesRow + 1)
+            TalkModesRow = TalkModesRow + 1
         End While
 
         Return tRawLine
@@ -346,7 +346,7 @@ Partial Friend Class frmLauncher
         Dim tLeftHalf As String
         Dim tRightHalf As String
 
-        iLocBreaker = CShort(InStr(tRawLine, TalkModes(0)))
+        iLocBreaker = InStr(tRawLine, TalkModes(0))
 
         If iLocBreaker > 0 Then
             If ChatColours(0).exclude = "Exclude Auto" Then
@@ -368,12 +368,12 @@ Partial Friend Class frmLauncher
         ' it, e.g. "[Tag] Bob: hi" becomes "Bob: hi". With no "]", iLocBreaker is 0 and only the
         ' "[" is dropped.
         If Strings.Left(tRawLine, 1) = "[" Then
-            iLocBreaker = CShort(InStr(tRawLine, "]"))
+            iLocBreaker = InStr(tRawLine, "]")
             tRawLine = Mid(tRawLine, iLocBreaker + 2)
         End If
 
         If iBoldSpeaker Then
-            iLocBreaker = CShort(InStr(tRawLine, ":"))
+            iLocBreaker = InStr(tRawLine, ":")
             If iLocBreaker > 0 Then
                 tLeftHalf = "<B>" & Strings.Left(tRawLine, iLocBreaker - 1)
                 ' The colon stays outside the bold tags, e.g. "Bob: hi" becomes "<B>Bob</B>: hi".
@@ -397,14 +397,14 @@ Partial Friend Class frmLauncher
         Dim iLocEnd As Short
         Dim tEscape As String
 
-        iLocBreaker = CShort(InStr(tRawLine, "<"))
+        iLocBreaker = InStr(tRawLine, "<")
 
         While iLocBreaker > 0
             tEscape = Mid(tRawLine, iLocBreaker + 1, 2)
             If (tEscape = "/c") Or (tEscape = "/C") Then
-                iLocEnd = CShort(iLocBreaker + 2)
+                iLocEnd = iLocBreaker + 2
             Else
-                iLocEnd = CShort(InStr(tRawLine, ">"))
+                iLocEnd = InStr(tRawLine, ">")
                 ' InStr finds the first ">" in the line, which may lie before this "<"; then only
                 ' the "<" is removed.
                 If iLocEnd < iLocBreaker Then iLocEnd = iLocBreaker
@@ -413,16 +413,16 @@ Partial Friend Class frmLauncher
             tRightHalf = Mid(tRawLine, iLocEnd + 1)
             tRawLine = tLeftHalf & tRightHalf
 
-            iLocBreaker = CShort(InStr(tRawLine, "<"))
+            iLocBreaker = InStr(tRawLine, "<")
         End While
 
-        iLocEnd = CShort(InStr(tRawLine, ">"))
+        iLocEnd = InStr(tRawLine, ">")
         While iLocEnd > 0
             tLeftHalf = Strings.Left(tRawLine, iLocEnd - 1)
             tRightHalf = Mid(tRawLine, iLocEnd + 1)
             tRawLine = tLeftHalf & tRightHalf
 
-            iLocEnd = CShort(InStr(tRawLine, ">"))
+            iLocEnd = InStr(tRawLine, ">")
         End While
         Return tRawLine
     End Function
@@ -436,7 +436,7 @@ Partial Friend Class frmLauncher
         Dim bFlag As Boolean
 
         bFlag = False
-        AscChar = CShort(Asc(tChar))
+        AscChar = Asc(tChar)
         If (AscChar >= 65) And (AscChar <= 90) Then bFlag = True
         If (AscChar >= 97) And (AscChar <= 122) Then bFlag = True
         Return bFlag
@@ -454,7 +454,7 @@ Partial Friend Class frmLauncher
         Dim tLeftHalf As String
         Dim sColourTochange As String
 
-        iLocStart = CShort(InStr(tRawLine, tOOCDel1))
+        iLocStart = InStr(tRawLine, tOOCDel1)
         If (iLocStart > 0) Then
             ' "Exclude Auto" drops the line only when the marker is present.
             If ChatColours(4).exclude = "Exclude Auto" Then Return ""
@@ -478,7 +478,7 @@ Partial Friend Class frmLauncher
         tStartHTML = Strings.Left(tRawLine, iLocStart - 1) & "<font color=" & sColourTochange & ">"
 
         If Not tOOCDel2 = "" Then
-            iLocEnd = CShort(InStrRev(tRawLine, tOOCDel2))
+            iLocEnd = InStrRev(tRawLine, tOOCDel2)
             If iLocEnd > iLocStart Then
                 tLeftHalf = Mid(tRawLine, iLocStart, iLocEnd - iLocStart + 1) & "</font>" & Mid(tRawLine, iLocEnd + 1)
             Else
@@ -548,7 +548,7 @@ Partial Friend Class frmLauncher
         Dim ContainsFilterString As String
         Dim ContainsFailString As String
 
-        iFileNo = CShort(FreeFile())
+        iFileNo = FreeFile()
 
         If Dir(tCountFile) = "" Then Return 0
 
@@ -557,11 +557,11 @@ Partial Friend Class frmLauncher
 
         FileOpen(iFileNo, tCountFile, OpenMode.Input)
         Do Until EOF(iFileNo)
-            sLine = CStr(LineInput(iFileNo))
+            sLine = LineInput(iFileNo)
             ' don't count lines containing server info
             If InStr(sLine, ContainsFilterString) = 0 And _
                 InStr(sLine, ContainsFailString) = 0 Then
-                iLineCount = CShort(iLineCount + 1)
+                iLineCount = iLineCount + 1
             End If
         Loop
         FileClose(iFileNo)
@@ -582,22 +582,22 @@ Partial Friend Class frmLauncher
         Dim OutFileLine As String
         Dim RawFileLine As String   'must dim as string for delimiter to print as " not cr lf
 
-        iTXTfileNo = CShort(FreeFile())
+        iTXTfileNo = FreeFile()
         FileOpen(iTXTfileNo, tPath & tChatFileName & ".txt", OpenMode.Input)
 
-        iHTMfileNo = CShort(FreeFile())
+        iHTMfileNo = FreeFile()
         tLastHTMLfile = tPath & tChatFileName & ".htm"
         FileOpen(iHTMfileNo, tLastHTMLfile, OpenMode.Output)
 
-        LeftBG = CStr(HexRGB(MiscColours, 0))
-        LeftText = CStr(HexRGB(ChatColours, 0))
+        LeftBG = HexRGB(MiscColours, 0)
+        LeftText = HexRGB(ChatColours, 0)
 
         Call PrintLine(iHTMfileNo, "<HTML><BODY BGCOLOR=" & LeftBG & " TEXT=" & LeftText & ">" & Chr(13))
         Call PrintLine(iHTMfileNo, "<!-- Generated by Lola ChatConvert Function -->")
 
         Do Until EOF(iTXTfileNo)
-            RawFileLine = CStr(LineInput(iTXTfileNo))
-            OutFileLine = CStr(EditedLine(RawFileLine))
+            RawFileLine = LineInput(iTXTfileNo)
+            OutFileLine = EditedLine(RawFileLine)
             If Not OutFileLine = "" Then
                 Call PrintLine(iHTMfileNo, (OutFileLine & "<BR>" & Chr(13)))
             End If
@@ -673,10 +673,10 @@ Partial Friend Class frmLauncher
                     End If
                     cboServer.Items.RemoveAt(iListIndex)
                 Else
-                    iListIndex = CShort(iListIndex + 1)
+                    iListIndex = iListIndex + 1
                 End If
             Else
-                iListIndex = CShort(iListIndex + 1)
+                iListIndex = iListIndex + 1
             End If
         End While
     End Sub
@@ -729,73 +729,73 @@ Partial Friend Class frmLauncher
         ' Converts the MouseButtons flag to a small number: Left (&H100000) becomes 1. Only a left
         ' press shows the pressed (_dn) image, and MouseUp restores _df. The handlers below follow
         ' the same pattern.
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLogging.Image = Image.FromFile(tUIPath & "logging_dn.bmp")
     End Sub
 
     Private Sub pctLogging_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLogging.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLogging.Image = Image.FromFile(tUIPath & "logging_df.bmp")
     End Sub
 
     Private Sub pctServer_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctServer.MouseDown
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctServer.Image = Image.FromFile(tUIPath & "server_dn.bmp")
     End Sub
 
     Private Sub pctServer_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctServer.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctServer.Image = Image.FromFile(tUIPath & "server_df.bmp")
     End Sub
 
     Private Sub pctGeneral_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctGeneral.MouseDown
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctGeneral.Image = Image.FromFile(tUIPath & "general_dn.bmp")
     End Sub
 
     Private Sub pctGeneral_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctGeneral.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctGeneral.Image = Image.FromFile(tUIPath & "general_df.bmp")
     End Sub
 
     Private Sub pctOpenLog_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctOpenLog.MouseDown
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctOpenLog.Image = Image.FromFile(tUIPath & "openlog_dn.bmp")
     End Sub
 
     Private Sub pctOpenLog_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctOpenLog.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctOpenLog.Image = Image.FromFile(tUIPath & "openlog_df.bmp")
     End Sub
 
     Private Sub pctLaunch_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLaunch.MouseDown
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLaunch.Image = Image.FromFile(tUIPath & "launch_dn.bmp")
     End Sub
 
     Private Sub pctLaunch_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctLaunch.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctLaunch.Image = Image.FromFile(tUIPath & "launch_df.bmp")
     End Sub
 
     Private Sub pctExit_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctExit.MouseDown
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctExit.Image = Image.FromFile(tUIPath & "exit_dn.bmp")
     End Sub
 
     Private Sub pctExit_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pctExit.MouseUp
-        Dim Button As Short = CShort(eventArgs.Button \ &H100000)
+        Dim Button As Short = eventArgs.Button \ &H100000
 
         If Button = System.Windows.Forms.MouseButtons.Left \ &H100000 Then pctExit.Image = Image.FromFile(tUIPath & "exit_df.bmp")
     End Sub
@@ -822,9 +822,9 @@ Partial Friend Class frmLauncher
             ' E.g. "C:\logs\chat.txt" gives tInDir "C:\logs\" and tLogFilename "chat". ChatConvert
             ' adds ".txt" back, so the file read is always the .txt of that name, whatever
             ' extension was picked.
-            iDirPathEnd = CShort(InStrRev(tOpenname, "\"))
+            iDirPathEnd = InStrRev(tOpenname, "\")
             tInDir = Strings.Left(tOpenname, iDirPathEnd)
-            iNameEnd = CShort(InStrRev(tOpenname, "."))
+            iNameEnd = InStrRev(tOpenname, ".")
             tLogFilename = Mid(tOpenname, iDirPathEnd + 1, iNameEnd - iDirPathEnd - 1)
             txtPeek.Text = ""
             ' With no server selected, the "Default settings" logging options are used.
@@ -843,10 +843,10 @@ Partial Friend Class frmLauncher
     Private Sub SaveGeneralIni(ByVal tServerName As String)
         Dim iFileNo As Short
 
-        iFileNo = CShort(FreeFile())
+        iFileNo = FreeFile()
 
         FileOpen(iFileNo, tLolaPath & "\lola.ini", OpenMode.Output)
-        PrintLine(iFileNo, "ExitOnLaunch=" & CStr(iExitOnLaunch))
+        PrintLine(iFileNo, "ExitOnLaunch=" & iExitOnLaunch)
         PrintLine(iFileNo, "LastServer=" & tServerName)
         PrintLine(iFileNo, "NWNPathInUse=" & tDataPath)
         PrintLine(iFileNo, "Language=" & tLanguage)
@@ -861,7 +861,7 @@ Partial Friend Class frmLauncher
     Private Sub AddPathReminder(ByRef tPath As String, ByRef tDestFolder As String)
         Dim iFileNo As Short
 
-        iFileNo = CShort(FreeFile())
+        iFileNo = FreeFile()
         FileOpen(iFileNo, tDestFolder & "\originalpath.txt", OpenMode.Output)
         PrintLine(iFileNo, tPath)
         FileClose(iFileNo)
@@ -949,7 +949,7 @@ L0:
 
             txtPeek.Text = ""
 
-            iDriveLetterLoc = CShort(InStrRev(tDataPath, ":"))
+            iDriveLetterLoc = InStrRev(tDataPath, ":")
             tDriveCommand = Mid(tDataPath, 1, iDriveLetterLoc - 1)
             tDriveCommand = UCase(tDriveCommand)
             ChDrive(tDriveCommand)
@@ -1068,16 +1068,16 @@ L0:
             Call CheckNWNIni()
 
             dlgOpenOpen.CheckFileExists = True
-            dlgOpenOpen.InitialDirectory = CStr(tDataPath & "\logs\")
+            dlgOpenOpen.InitialDirectory = tDataPath & "\logs\"
 
             ' A session's log is only left unfiled when exit-on-launch is set, since that path
             ' ends the program right after starting the game. Otherwise tReply stays 0 and the Yes
             ' branch below is skipped.
             If iExitOnLaunch And Not tLastServer = "" Then
                 If CountTheLines(tDataPath & "\logs\nwclientlog1.txt") > 0 Then
-                    tReply = CShort(MsgBox("There is a log file waiting to be processed." & Chr(13) & _
+                    tReply = MsgBox("There is a log file waiting to be processed." & Chr(13) & _
                                             "Would you like to associate it with the last server you launched, " & tLastServer & "?", _
-                                            vbYesNo, "Log File awaits processing"))
+                                            vbYesNo, "Log File awaits processing")
                 End If
             End If
 
@@ -1092,10 +1092,10 @@ L0:
             iUseOverride = False
             Call OverrideCheck()
         Else
-            tReply = CShort(MsgBox("NWN installation not detected!" & Chr(13) & _
+            MsgBox("NWN installation not detected!" & Chr(13) & _
                                     "Please open General Preferences and select a valid installation.", _
                                     MsgBoxStyle.OkOnly, _
-                                    "Where is NWN?"))
+                                    "Where is NWN?")
         End If
         bStartup = False
     End Sub

@@ -203,7 +203,7 @@ Friend Class frmServerSett
 	
 	Private Sub lblPlPassword_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblPlPassword.Click
 		
-		If txtPlayerPassword.PasswordChar = CStr("*") Then
+		If txtPlayerPassword.PasswordChar = "*" Then
 			' Chr(0) as PasswordChar shows the text in clear; each label click toggles it.
 			txtPlayerPassword.PasswordChar = Chr(0)
 		Else
@@ -228,7 +228,7 @@ Friend Class frmServerSett
 	
 	Private Sub lblPassword_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblPassword.Click
 		
-		If txtPass.PasswordChar = CStr("*") Then
+		If txtPass.PasswordChar = "*" Then
 			txtPass.PasswordChar = Chr(0)
 		Else
 			txtPass.PasswordChar = "*"
