@@ -451,7 +451,7 @@ Partial Friend Class frmLauncher
         Dim iLocStart As Short
         Dim iLocEnd As Short
         Dim tStartHTML As String
-        Dim tLeftHalf As String
+        Dim tRightHalf As String
         Dim sColourTochange As String
 
         iLocStart = InStr(tRawLine, tOOCDel1)
@@ -480,15 +480,15 @@ Partial Friend Class frmLauncher
         If Not tOOCDel2 = "" Then
             iLocEnd = InStrRev(tRawLine, tOOCDel2)
             If iLocEnd > iLocStart Then
-                tLeftHalf = Mid(tRawLine, iLocStart, iLocEnd - iLocStart + 1) & "</font>" & Mid(tRawLine, iLocEnd + 1)
+                tRightHalf = Mid(tRawLine, iLocStart, iLocEnd - iLocStart + 1) & "</font>" & Mid(tRawLine, iLocEnd + 1)
             Else
-                tLeftHalf = Mid(tRawLine, iLocStart) & "</font>"
+                tRightHalf = Mid(tRawLine, iLocStart) & "</font>"
             End If
         Else
-            tLeftHalf = Mid(tRawLine, iLocStart) & "</font>"
+            tRightHalf = Mid(tRawLine, iLocStart) & "</font>"
         End If
 
-        Return tStartHTML & tLeftHalf
+        Return tStartHTML & tRightHalf
     End Function
 
     Public Function EditedLine(ByVal tRawLine As String) As String

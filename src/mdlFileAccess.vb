@@ -530,7 +530,7 @@ ErrorLabel:
     Public Sub ChangeLanguage()
         Dim iFind As Short
         Dim tTmpString, tSourcePath As String
-        Dim iDummy As Short
+        Dim iMode As Short
 
         tTmpString = ""
         tSourcePath = tLolaPath & "\language.ini"
@@ -553,12 +553,12 @@ ErrorLabel:
                 If tTmpString = "[" & tLanguage & "]" Then Exit Do
             Loop
 
-            For iDummy = 0 To 5
+            For iMode = 0 To 5
                 If Not EOF(iFind) Then
                     tTmpString = LineInput(iFind)
                 End If
-                TalkModes(iDummy) = "[" & tTmpString & "]"
-            Next iDummy
+                TalkModes(iMode) = "[" & tTmpString & "]"
+            Next iMode
             FileClose(iFind)
         End If
     End Sub
