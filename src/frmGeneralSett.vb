@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
 
 Partial Friend Class frmGeneralSett
@@ -123,8 +122,7 @@ Partial Friend Class frmGeneralSett
                 If tChar = "]" Then
                     ' Strips the brackets: "[German]" has length 8, so 6 characters from position
                     ' 2 give "German".
-                    FName = Mid(TitleString, 2, EndLen - 2)
-                    cboLanguage.Items.Add(FName)
+                    cboLanguage.Items.Add(Mid(TitleString, 2, EndLen - 2))
                 End If
             End If
         Loop
