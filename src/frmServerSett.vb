@@ -39,17 +39,15 @@ Friend Class frmServerSett
 		' True, Unchecked is False.
 		If chkLastLogin.CheckState Then
 			txtPlayerName.Enabled = False
-			' An OLE value with the high bit set is a system colour index. This one gives the same
-			' GrayText the designer uses, and &H80000005 gives Window.
-			txtPlayerName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+			txtPlayerName.BackColor = System.Drawing.SystemColors.GrayText
 			txtPlayerPassword.Enabled = False
-			txtPlayerPassword.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+			txtPlayerPassword.BackColor = System.Drawing.SystemColors.GrayText
 			chkLastLogin.Text = "Use last player login"
 		Else
 			txtPlayerName.Enabled = True
-			txtPlayerName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtPlayerName.BackColor = System.Drawing.SystemColors.Window
 			txtPlayerPassword.Enabled = True
-			txtPlayerPassword.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtPlayerPassword.BackColor = System.Drawing.SystemColors.Window
 			chkLastLogin.Text = "Use this player login"
 		End If
 		
@@ -62,11 +60,11 @@ Friend Class frmServerSett
 		If chkOverrideSwitch.CheckState Then
 			txtOverridePath.Enabled = True
 			cmdBrowse.Enabled = True
-			txtOverridePath.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtOverridePath.BackColor = System.Drawing.SystemColors.Window
 		Else
 			txtOverridePath.Enabled = False
 			cmdBrowse.Enabled = False
-			txtOverridePath.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+			txtOverridePath.BackColor = System.Drawing.SystemColors.GrayText
 		End If
 		
 		Call CheckForSave()
@@ -176,9 +174,9 @@ Friend Class frmServerSett
 			' CheckStateChanged; the player boxes are enabled here as well to match.
 			chkLastLogin.CheckState = System.Windows.Forms.CheckState.Unchecked
 			txtPlayerName.Enabled = True
-			txtPlayerName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtPlayerName.BackColor = System.Drawing.SystemColors.Window
 			txtPlayerPassword.Enabled = True
-			txtPlayerPassword.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtPlayerPassword.BackColor = System.Drawing.SystemColors.Window
 		End If
 		
 		txtPlayerName.Text = tPlayerName
@@ -186,12 +184,12 @@ Friend Class frmServerSett
 		If iUseOverride Then
 			txtOverridePath.Enabled = True
 			cmdBrowse.Enabled = True
-			txtOverridePath.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtOverridePath.BackColor = System.Drawing.SystemColors.Window
 			chkOverrideSwitch.CheckState = System.Windows.Forms.CheckState.Checked
 		Else
 			txtOverridePath.Enabled = False
 			cmdBrowse.Enabled = False
-			txtOverridePath.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+			txtOverridePath.BackColor = System.Drawing.SystemColors.GrayText
 			chkOverrideSwitch.CheckState = System.Windows.Forms.CheckState.Unchecked
 		End If
 		txtOverridePath.Text = tOverridePath

@@ -54,6 +54,7 @@ Public Class SettingsTests
         Click(form.chkOverrideSwitch)
         Assert.True(form.cmdSave.Enabled)
         Click(form.chkLastLogin)
+        Assert.Equal(Drawing.SystemColors.Window, form.txtPlayerName.BackColor)
         Leave(form.txtPlayerName, form.txtIP)
         Assert.Same(form.txtPlayerName, form.ActiveControl)
         form.txtPlayerName.Text = "Hero"
