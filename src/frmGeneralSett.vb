@@ -7,8 +7,8 @@ Partial Friend Class frmGeneralSett
 
     Private Sub CheckForChange()
         ' Apply is enabled only while some control or the path differs from the stored settings;
-        ' any non-zero CheckState counts as on.
-        If iLoggingEnabled = (chkDoLogging.CheckState <> 0) And iCamUnlocked = (chkUnlockCamera.CheckState <> 0) And iGoreUnlocked = (chkUnlockGore.CheckState <> 0) And iExitOnLaunch = (chkCloseLola.CheckState <> 0) And cboLanguage.Text = tLanguage And txtPath.Text = tDataPath Then
+        ' any CheckState but Unchecked counts as on.
+        If iLoggingEnabled = (chkDoLogging.CheckState <> CheckState.Unchecked) And iCamUnlocked = (chkUnlockCamera.CheckState <> CheckState.Unchecked) And iGoreUnlocked = (chkUnlockGore.CheckState <> CheckState.Unchecked) And iExitOnLaunch = (chkCloseLola.CheckState <> CheckState.Unchecked) And cboLanguage.Text = tLanguage And txtPath.Text = tDataPath Then
             cmdSave.Enabled = False
         Else
             cmdSave.Enabled = True
@@ -68,13 +68,13 @@ Partial Friend Class frmGeneralSett
             End If
         End If
 
-        iExitOnLaunch = (chkCloseLola.CheckState <> 0)
+        iExitOnLaunch = (chkCloseLola.CheckState <> CheckState.Unchecked)
         If iLoggingEnabled <> chkDoLogging.CheckState Or iCamUnlocked <> chkUnlockCamera.CheckState Or iGoreUnlocked <> chkUnlockGore.CheckState Then
-            Call UpdateNWNSettings((chkDoLogging.CheckState <> 0), (chkUnlockCamera.CheckState <> 0), (chkUnlockGore.CheckState <> 0))
+            Call UpdateNWNSettings((chkDoLogging.CheckState <> CheckState.Unchecked), (chkUnlockCamera.CheckState <> CheckState.Unchecked), (chkUnlockGore.CheckState <> CheckState.Unchecked))
         End If
-        iLoggingEnabled = (chkDoLogging.CheckState <> 0)
-        iCamUnlocked = (chkUnlockCamera.CheckState <> 0)
-        iGoreUnlocked = (chkUnlockGore.CheckState <> 0)
+        iLoggingEnabled = (chkDoLogging.CheckState <> CheckState.Unchecked)
+        iCamUnlocked = (chkUnlockCamera.CheckState <> CheckState.Unchecked)
+        iGoreUnlocked = (chkUnlockGore.CheckState <> CheckState.Unchecked)
 
         If tLanguage <> cboLanguage.Text Then
             tLanguage = cboLanguage.Text
