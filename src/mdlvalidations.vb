@@ -74,11 +74,8 @@ Module mdlValidations
                             tReturnedIP = Mid(tIP, 1, iIPchar - 1)
                             ValidServerIP = Val(singlePart)
                             'Trust that user knows what they're doing and let them connect to their port
-                        Else
                         End If
-                    Else
                     End If
-                Else
                 End If
             Else
                 'No separate port for server exists, make sure that the value given is a valid IP
@@ -91,7 +88,6 @@ Module mdlValidations
                     Else
                         ValidServerIP = 0
                     End If
-                Else
                 End If
             End If
         End If
