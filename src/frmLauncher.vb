@@ -24,25 +24,23 @@ Partial Friend Class frmLauncher
     ''' Reads a string value under HKEY_LOCAL_MACHINE; AltQueryValue reads under HKEY_CLASSES_ROOT.
     ''' </summary>
     Public Function QueryValue(ByRef sKeyName As String, ByRef sValueName As String) As Object
-        Dim lRetVal As Integer '  return value of API function
         Dim hKey As Integer         ' handle of opened key
         Dim vValue As String     ' setting of queried value
 
         vValue = ""
-        lRetVal = RegOpenKeyEx(HKEY_LOCAL_MACHINE, sKeyName, 0, KEY_QUERY_VALUE, hKey)
-        lRetVal = QueryValueEx(hKey, sValueName, vValue)
+        RegOpenKeyEx(HKEY_LOCAL_MACHINE, sKeyName, 0, KEY_QUERY_VALUE, hKey)
+        QueryValueEx(hKey, sValueName, vValue)
         RegCloseKey(hKey)
         QueryValue = vValue
     End Function
 
     Public Function AltQueryValue(ByRef sKeyName As String, ByRef sValueName As String) As Object
-        Dim lRetVal As Integer '  return value of API function
         Dim hKey As Integer         ' handle of opened key
         Dim vValue As String    ' setting of queried value
 
         vValue = ""
-        lRetVal = RegOpenKeyEx(HKEY_CLASSES_ROOT, sKeyName, 0, KEY_QUERY_VALUE, hKey)
-        lRetVal = QueryValueEx(hKey, sValueName, vValue)
+        RegOpenKeyEx(HKEY_CLASSES_ROOT, sKeyName, 0, KEY_QUERY_VALUE, hKey)
+        QueryValueEx(hKey, sValueName, vValue)
         RegCloseKey(hKey)
         AltQueryValue = vValue
     End Function
