@@ -86,12 +86,7 @@ Partial Friend Class frmGeneralSett
     End Sub
 
     Private Sub txtPath_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtPath.TextChanged
-        ' A differing path enables Apply here directly; otherwise CheckForChange decides.
-        If txtPath.Text <> tDataPath Then
-            cmdSave.Enabled = True
-        Else
-            CheckForChange()
-        End If
+        CheckForChange()
     End Sub
 
     'Build the list of languages
@@ -203,11 +198,7 @@ Partial Friend Class frmGeneralSett
             txtPath.Text = tNWNPath
             txtPath.Visible = False
             cmdBrowse.Visible = False
-            If tDataPath <> tNWNPath Then
-                cmdSave.Enabled = True
-            Else
-                CheckForChange()
-            End If
+            CheckForChange()
         End If
     End Sub
 End Class
